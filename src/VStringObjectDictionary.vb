@@ -61,13 +61,13 @@ Public Class VStringObjectDictionary
     End Function
 
     Public Sub GetItemAndKeyList(ByRef o As Object, ByRef s As Object)
-        Dim m1 As String() = New String(myDictionary.Count) {}
-        Dim m2 As Object() = New Object(myDictionary.Count) {}
-        ' Keys and Values enumerate in the same order, so m1(i) pairs with m2(i).
-        myDictionary.Keys.CopyTo(m1, 0)
-        myDictionary.Values.CopyTo(m2, 0)
-        o = m1
-        s = m2
+        Dim keys As String() = New String(myDictionary.Count) {}
+        Dim items As Object() = New Object(myDictionary.Count) {}
+        ' Keys and Values enumerate in the same order, so keys(i) pairs with items(i).
+        myDictionary.Keys.CopyTo(keys, 0)
+        myDictionary.Values.CopyTo(items, 0)
+        o = keys
+        s = items
     End Sub
 
     Public Function KeyList() As Object
