@@ -57,7 +57,7 @@ Public Class VStringObjectDictionary
     Public Function GetFirstKey() As String
         Dim list As New List(Of String)(myDictionary.Keys)
         ' Throws when the dictionary is empty; which key comes first is not defined by Dictionary.
-        Return (list.Item(0))
+        Return list.Item(0)
     End Function
 
     Public Sub GetItemAndKeyList(ByRef o As Object, ByRef s As Object)
